@@ -1,0 +1,51 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Những việc chung của các test: cơ sở dữ liệu test và trả lời hộp thông báo.</summary>
+Public Module TroGiup
+    Public Function Bang(ByVal lenh As String) As DataTable
+        Return New sys_ConData.sys_ConData().ExecQuery_ReturnTable(lenh)
+    End Function
+
+    Public Sub Sql(ByVal lenh As String)
+        Bang(lenh)
+    End Sub
+
+    ''' <summary>Xoá dữ liệu các bảng rồi đặt danh mục mẫu: kho KDL, KHAC; món MON1, MON2; NVL NVL1, NVL2.</summary>
+    Public Sub DuLieuMau()
+        Sql("delete from S06T_DinhLuong; delete from S06T_MonBan; delete from S06T_NVLSuDung; delete from S00T_HangHoa; " &
+            "delete from S00T_KhoHang; delete from S00T_NhanVien; delete from S00T_CongTy; " &
+            "insert into S00T_KhoHang values ('KDL','Kho đồ lạnh'),('KHAC','Kho khác'); " &
+            "insert into S00T_HangHoa values ('MON1','Phở bò','Tô','MON'),('MON2','Cơm gà','Đĩa','MON')," &
+            "('NVL1','Thịt bò','kg','NVL'),('NVL2','Bánh phở','kg','NVL')")
+    End Sub
+
+    ''' <summary>
+    ''' Chạy hanhDong; mỗi hộp thông báo mở ra được bấm nút có chữ nut (OK, Yes, No). Trả về chữ của các hộp,
+    ''' nối bằng "|".
+    ''' </summary>
+    Public Function TraLoi(ByVal hanhDong As Action, Optional ByVal nut As String = "OK") As String
+        Dim chu As New List(Of String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.GetType().Name <> "MessageBoxForm" Then Continue For
+                                   chu.Add(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                                   For Each c As Control In f.Controls
+                                       If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = nut Then CType(c, Button).PerformClick() : Exit For
+                                   Next
+                                   Exit For
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            hanhDong()
+        Finally
+            t.Stop()
+        End Try
+        Return String.Join("|", chu)
+    End Function
+End Module
