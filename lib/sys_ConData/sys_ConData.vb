@@ -90,7 +90,10 @@ Public Class sys_ConData
             For Each lenh As MySqlCommand In {da.InsertCommand, da.UpdateCommand, da.DeleteCommand}
                 lenh.Transaction = tr
             Next
+            ' Các dòng chỉ được nhận là đã ghi khi cả bảng ghi xong, để lần lưu lại sau một lỗi ghi đủ các dòng.
+            da.AcceptChangesDuringUpdate = False
             da.Update(dt)
+            dt.AcceptChanges()
         End Using
     End Sub
 End Class

@@ -1,0 +1,78 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+Public Class sg_ControlsTest
+    Private Function Bang2Cot(ParamArray dong()() As Object) As DataTable
+        Dim dt As New DataTable
+        dt.Columns.Add("Code")
+        dt.Columns.Add("Name")
+        For Each d In dong
+            dt.Rows.Add(d)
+        Next
+        Return dt
+    End Function
+
+    <Fact>
+    Public Sub ComboDatMaTrongCodeKhongPhaiNguoiDungChon()
+        Dim c As New sg_Controls.sg_ComboTwoCol With {.aaDataSource = Bang2Cot({"KDL", "Kho đồ lạnh"}, {"KHAC", "Kho khác"})}
+        Dim suKien As New List(Of String)
+        AddHandler c.aaItemChanged, Sub() suKien.Add("doi " & c.aaValueCode)
+        AddHandler c.aaItemSelected, Sub() suKien.Add("chon " & c.aaValueCode)
+        c.aaValueCode = "KHAC"
+        Assert.Equal("Kho khác", c.aaValueName)
+        c.aaValueCode = "XYZ"
+        Assert.Equal("", c.aaValueCode)
+        c.ChonMa("KDL")
+        Assert.Equal({"doi KHAC", "doi ", "doi KDL", "chon KDL"}, suKien)
+    End Sub
+
+    <Fact>
+    Public Sub SoPhanNhomVanChoSo()
+        Dim t As New sg_Controls.sg_TextBox With {.aaOnlyNumber = True, .aaDecimalPoint = True, .aaFormatThousands = True}
+        t.aaText = 1234.5
+        Assert.Equal("1,234.5", t.aaText)
+        Dim dt As New DataTable
+        dt.Columns.Add("DinhLuong", GetType(Decimal))
+        dt.Rows.Add(t.aaText)
+        Assert.Equal(1234.5D, dt.Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRowNullChiXoaDongThieuCotBatBuoc()
+        Dim dt As New DataTable
+        dt.Columns.Add("MaNVL")
+        dt.Columns.Add("MaKho")
+        dt.Rows.Add("NVL0", Nothing)
+        dt.AcceptChanges()
+        dt.Rows(0).Delete()
+        dt.Rows.Add("NVL1", "KDL")
+        dt.Rows.Add("NVL2", Nothing)
+        dt.Rows.Add("NVL3", "")
+        dt.Rows.Add("", "KDL")
+        Dim g As New sg_Controls.sg_Grid With {.aaColNotNull = "MaHang,MaKho", .DataSource = dt}
+        g.aaDeleteRowNull()
+        Assert.Equal({"NVL1", ""}, dt.Select().Select(Function(r) r("MaNVL").ToString()))
+    End Sub
+
+    ' Phím gõ vào ô đang nhập, đi qua form như khi người dùng gõ (KeyPreview).
+    Private Sub Go(ByVal o As Control, ByVal phim As Keys)
+        Dim m As Message = Message.Create(o.Handle, &H100, New IntPtr(CInt(phim)), IntPtr.Zero)
+        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, {m})
+    End Sub
+
+    <Fact>
+    Public Sub F11LuuDinhDangLuoiEscDongForm()
+        Dim f As New sys_InheritsForm.Template_4
+        Dim o As New TextBox
+        Dim luu As Integer = 0
+        f.Controls.Add(o)
+        AddHandler f.aaSaveFormatGrids, Sub() luu += 1
+        f.Show()
+        Go(o, Keys.F11)
+        Assert.Equal(1, luu)
+        Assert.False(f.IsDisposed)
+        Go(o, Keys.Escape)
+        Assert.True(f.IsDisposed)
+    End Sub
+End Class
