@@ -29,25 +29,13 @@ Public Class S06F_ImportDinhLuongTest
 
     ''' <summary>Trả lời hộp chọn file của Mono (CommonDialog+DialogForm): gõ tenFile rồi bấm Open, hoặc Cancel khi Nothing.</summary>
     Private Sub ChonFile(ByVal tenFile As String, ByVal hanhDong As Action)
-        Dim bf = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.GetType().Name <> "DialogForm" Then Continue For
-                                   t.Stop()
-                                   If tenFile Is Nothing Then f.CancelButton.PerformClick() : Exit For
-                                   Dim hop = f.GetType().GetField("owner", bf).GetValue(f)
-                                   GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(hop).Text = tenFile
-                                   f.AcceptButton.PerformClick()
-                                   Exit For
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            hanhDong()
-        Finally
-            t.Stop()
-        End Try
+        KhiMoForm("DialogForm", Sub(f)
+                                    If tenFile Is Nothing Then f.CancelButton.PerformClick() : Exit Sub
+                                    Dim bf = BindingFlags.NonPublic Or BindingFlags.Instance
+                                    Dim hop = f.GetType().GetField("owner", bf).GetValue(f)
+                                    GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(hop).Text = tenFile
+                                    f.AcceptButton.PerformClick()
+                                End Sub, hanhDong)
     End Sub
 
     <Fact>
@@ -89,9 +77,8 @@ Public Class S06F_ImportDinhLuongTest
             ' Lưu lại sau lỗi ghi đủ các dòng.
             Sql("delete from S06T_DinhLuong")
             Assert.Equal("Lưu thành công !", TraLoi(AddressOf f.btnF4.PerformClick))
-            Dim kq = Bang("select concat_ws(' ', MaMon, MaNVL, NgayBD, NgayKT, MaKho, DinhLuong) x from S06T_DinhLuong order by 1")
             Assert.Equal({"MON1 NVL1 2024-01-01 KDL 0.2500", "MON1 NVL2 2024-01-01 2024-12-31 KDL 0.1500", "MON2 NVL1 2024-02-01 KDL 0.2000"},
-                         kq.AsEnumerable().Select(Function(r) r("x").ToString()))
+                         Chu("select concat_ws(' ', MaMon, MaNVL, NgayBD, NgayKT, MaKho, DinhLuong) from S06T_DinhLuong order by 1"))
         Finally
             f.Close()
         End Try

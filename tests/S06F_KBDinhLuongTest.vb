@@ -41,8 +41,7 @@ Public Class S06F_KBDinhLuongTest
     End Function
 
     Private Function DongDB() As String()
-        Return Bang("select concat_ws(' ',MaMon,MaNVL,MaKho,NgayBD=curdate(),NgayKT,round(DinhLuong,2)) as x from S06T_DinhLuong order by 1") _
-            .AsEnumerable().Select(Function(r) r("x").ToString()).ToArray()
+        Return Chu("select concat_ws(' ',MaMon,MaNVL,MaKho,NgayBD=curdate(),NgayKT,round(DinhLuong,2)) from S06T_DinhLuong order by 1")
     End Function
 
     <Fact>

@@ -37,8 +37,7 @@ Public Class S06M_DinhLuongTest
     End Function
 
     Private Function SuDung() As String()
-        Return Bang("select concat(date_format(Ngay,'%d'),' ',MaKho,' ',MaNVL,' ',round(SoLuong,2)) as x from S06T_NVLSuDung order by 1") _
-            .AsEnumerable().Select(Function(r) r("x").ToString()).ToArray()
+        Return Chu("select concat(date_format(Ngay,'%d'),' ',MaKho,' ',MaNVL,' ',round(SoLuong,2)) from S06T_NVLSuDung order by 1")
     End Function
 
     <Fact>

@@ -23,22 +23,17 @@ Public Module TroGiup
             "('NVL1','Thịt bò','kg','NVL'),('NVL2','Bánh phở','kg','NVL')")
     End Sub
 
-    ''' <summary>
-    ''' Chạy hanhDong; mỗi hộp thông báo mở ra được bấm nút có chữ nut (OK, Yes, No). Trả về chữ của các hộp,
-    ''' nối bằng "|".
-    ''' </summary>
-    Public Function TraLoi(ByVal hanhDong As Action, Optional ByVal nut As String = "OK") As String
-        Dim chu As New List(Of String)
+    ''' <summary>Cột đầu của các dòng mà lệnh trả về, dạng chữ.</summary>
+    Public Function Chu(ByVal lenh As String) As String()
+        Return Bang(lenh).AsEnumerable().Select(Function(r) r(0).ToString()).ToArray()
+    End Function
+
+    ''' <summary>Chạy hanhDong; mỗi lần một form loại tenLoai (hộp thông báo, hộp chọn file) mở ra thì xuLy làm với nó.</summary>
+    Public Sub KhiMoForm(ByVal tenLoai As String, ByVal xuLy As Action(Of Form), ByVal hanhDong As Action)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.GetType().Name <> "MessageBoxForm" Then Continue For
-                                   chu.Add(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
-                                   For Each c As Control In f.Controls
-                                       If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = nut Then CType(c, Button).PerformClick() : Exit For
-                                   Next
-                                   Exit For
-                               Next
+                               Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = tenLoai)
+                               If f IsNot Nothing Then xuLy(f)
                            End Sub
         t.Start()
         Try
@@ -46,6 +41,19 @@ Public Module TroGiup
         Finally
             t.Stop()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Chạy hanhDong; mỗi hộp thông báo mở ra được bấm nút có chữ nut (OK, Yes, No). Trả về chữ của các hộp,
+    ''' nối bằng "|".
+    ''' </summary>
+    Public Function TraLoi(ByVal hanhDong As Action, Optional ByVal nut As String = "OK") As String
+        Dim chu As New List(Of String)
+        KhiMoForm("MessageBoxForm", Sub(f)
+                                        chu.Add(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                                        Dim b = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = nut)
+                                        If b IsNot Nothing Then b.PerformClick()
+                                    End Sub, hanhDong)
         Return String.Join("|", chu)
     End Function
 End Module

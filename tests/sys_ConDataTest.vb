@@ -51,7 +51,6 @@ Public Class sys_ConDataTest
         o.Add_NewCommand("select * from S06T_DinhLuong", sys_ConData.sys_ConData.cmdType.TextCommand)
         o.UpdateTable(o.Get_NewCommand(), dt)
         o.CommitTransaction()
-        Dim kq As DataTable = Bang("select concat(MaMon, MaNVL, '=', round(DinhLuong)) as x from S06T_DinhLuong order by MaMon")
-        Assert.Equal({"MON1NVL1=5", "MON2NVL1=3"}, kq.AsEnumerable().Select(Function(r) r("x").ToString()))
+        Assert.Equal({"MON1NVL1=5", "MON2NVL1=3"}, Chu("select concat(MaMon, MaNVL, '=', round(DinhLuong)) from S06T_DinhLuong order by MaMon"))
     End Sub
 End Class
