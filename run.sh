@@ -2,6 +2,7 @@
 # ./run.sh test : cài phần còn thiếu, chạy MariaDB, build và chạy các test.
 # ./run.sh start: như trên rồi mở chương trình (cơ sở dữ liệu S06DinhLuong).
 set -e
+export PATH="$PATH:/usr/sbin"
 cd "$(dirname "$0")"
 PORT=3307 DATA=/var/tmp/s06dinhluong-mariadb
 need=""
