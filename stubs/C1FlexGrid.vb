@@ -48,6 +48,7 @@ Namespace C1.Win.C1FlexGrid
         Public Event StartEdit(ByVal sender As Object, ByVal e As RowColEventArgs)
         Public Event AfterEdit(ByVal sender As Object, ByVal e As RowColEventArgs)
         Private oSua As DataGridViewCell ' ô đang sửa bằng Editor
+        Private motLan As Boolean ' đang xử lý lần nhấp chuột thứ nhất
 
         Public Sub New()
             AllowUserToAddRows = False
@@ -113,7 +114,20 @@ Namespace C1.Win.C1FlexGrid
             End Set
         End Property
 
+        ''' <summary>
+        ''' Như C1: nhấp đầu dòng chọn dòng đó (Row); nhấp một lần vào ô đang chọn không sửa ô, chỉ nhấp đúp mới sửa, để lần
+        ''' nhấp thứ hai vẫn tới lưới và DoubleClick được báo với Row là dòng được nhấp.
+        ''' </summary>
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            Dim h As HitTestInfo = HitTest(e.X, e.Y)
+            If h.Type = DataGridViewHitTestType.RowHeader Then Row = h.RowIndex + 1
+            motLan = e.Clicks = 1
+            MyBase.OnMouseDown(e)
+            motLan = False
+        End Sub
+
         Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+            If motLan Then e.Cancel = True : Exit Sub
             Editor = Nothing
             RaiseEvent StartEdit(Me, New RowColEventArgs(e.RowIndex + 1, e.ColumnIndex + 1))
             If Editor Is Nothing Then MyBase.OnCellBeginEdit(e) : Exit Sub
@@ -130,7 +144,7 @@ Namespace C1.Win.C1FlexGrid
             AddHandler Editor.KeyDown, AddressOf Editor_KeyDown
         End Sub
 
-        ''' <summary>Xong việc sửa bằng Editor (EndEdit, Enter, Editor mất focus): chữ của Editor vào ô, ẩn Editor, rồi AfterEdit.</summary>
+        ''' <summary>Xong việc sửa bằng Editor (Enter, Editor mất focus): chữ của Editor vào ô, ẩn Editor, rồi AfterEdit.</summary>
         Private Sub KetThucSua(ByVal sender As Object, ByVal e As EventArgs)
             If oSua Is Nothing Then Exit Sub
             Dim o As DataGridViewCell = oSua
@@ -145,11 +159,6 @@ Namespace C1.Win.C1FlexGrid
         Private Sub Editor_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
             If e.KeyCode = Keys.Enter Then KetThucSua(sender, e) : Focus()
         End Sub
-
-        Public Shadows Function EndEdit() As Boolean
-            KetThucSua(Nothing, Nothing)
-            Return MyBase.EndEdit()
-        End Function
 
         ''' <summary>Độ rộng người dùng kéo được ghi lại như độ rộng đã đặt (Cols(i).Width).</summary>
         Protected Overrides Sub OnColumnWidthChanged(ByVal e As DataGridViewColumnEventArgs)

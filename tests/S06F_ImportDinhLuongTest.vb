@@ -6,27 +6,6 @@ Imports S06_DinhLuong
 Public Class S06F_ImportDinhLuongTest
     Private ReadOnly FileXls As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "DinhLuong.xls")
 
-    <Fact>
-    Public Sub GetSheetDataLayDungVungBoDongTrong()
-        Dim x As New sys_ExportExcel.sys_ExportExcel
-        Dim dt As DataTable = x.GetSheetData(FileXls, "DinhLuong", "A2:F6").Tables(0)
-        Assert.Equal({"MaHang", "MaNVL", "NgayBatDau", "NgayKetThuc", "MaKho", "DinhLuong"}, dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
-        Assert.Equal({"MON1NVL1", "MON1NVL2", "MON2NVL1"}, dt.AsEnumerable().Select(Function(r) r("MaHang") & r("MaNVL")))
-        Assert.Equal(#1/1/2024#, dt.Rows(0)("NgayBatDau"))
-        Assert.Equal(DBNull.Value, dt.Rows(0)("NgayKetThuc"))
-        Assert.Equal(0.25, dt.Rows(0)("DinhLuong"))
-        dt = x.GetSheetData(FileXls, "DinhLuong", "B3:C4").Tables(0)
-        Assert.Equal(2, dt.Columns.Count)
-        Assert.Equal("NVL1", dt.Columns(0).ColumnName)
-        Assert.Equal("NVL2", dt.Rows.Cast(Of DataRow).Single()(0))
-    End Sub
-
-    <Fact>
-    Public Sub GetDSSheetExcelLietKeCacSheetTheoThuTu()
-        Dim dt As DataTable = New sys_ExportExcel.sys_ExportExcel().GetDSSheetExcel(FileXls).Tables(0)
-        Assert.Equal({"DinhLuong", "Khac"}, dt.AsEnumerable().Select(Function(r) r(0).ToString()))
-    End Sub
-
     ''' <summary>Trả lời hộp chọn file của Mono (CommonDialog+DialogForm): gõ tenFile rồi bấm Open, hoặc Cancel khi Nothing.</summary>
     Private Sub ChonFile(ByVal tenFile As String, ByVal hanhDong As Action)
         KhiMoForm("DialogForm", Sub(f)

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports S06_DinhLuong
@@ -21,21 +20,38 @@ Public Class S06F_KBDinhLuongTest
         Return f
     End Function
 
-    ' Gọi On... của control (phím, nhấp đúp, bấm link) như khi người dùng làm; trả chữ các hộp thông báo.
-    Private Function Goi(ByVal c As Object, ByVal ten As String, ByVal e As EventArgs) As String
-        Return TraLoi(Sub() c.GetType().GetMethod(ten, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e}))
+    ' Phím k tới c như bàn phím gửi (WM_KEYDOWN), qua KeyPreview của form.
+    Private Function Phim(ByVal c As Control, ByVal k As Keys) As String
+        Return TraLoi(Sub() Gui(c, &H100, k))
     End Function
 
-    Private Function Phim(ByVal c As Control, ByVal k As Keys) As String
-        Return Goi(c, "OnKeyDown", New KeyEventArgs(k))
+    ' Người dùng nhấp vào c rồi gõ chu (chữ, số; vbCr là Enter): mỗi phím (WM_KEYDOWN) tới ô đang giữ focus, ký tự của nó
+    ' (WM_CHAR) tới cùng ô.
+    Private Function Go(ByVal c As Control, ByVal chu As String) As String
+        c.Focus()
+        Return TraLoi(Sub()
+                          For Each k As Char In chu
+                              Dim o As Control = OFocus()
+                              Gui(o, &H100, AscW(Char.ToUpper(k)))
+                              Gui(o, &H102, AscW(k))
+                          Next
+                      End Sub)
     End Function
+
+    ' Nhấp đúp chuột như X gửi (nhấn, nhả, nhấn lần hai, nhả) vào ô (col, row) của DataGridView; col = -1 là đầu dòng.
+    Private Sub NhapDup(ByVal g As DataGridView, ByVal col As Integer, ByVal row As Integer)
+        Dim r As Drawing.Rectangle = g.GetCellDisplayRectangle(col, row, False)
+        For Each m In {&H201, &H202, &H203, &H202}
+            Gui(g, m, If(m = &H202, 0, 1), (r.Y + r.Height \ 2) << 16 Or (r.X + r.Width \ 2))
+        Next
+    End Sub
 
     Private Function Dl(ByVal f As S06F_KBDinhLuong) As DataTable
         Return f.g.DataSource
     End Function
 
     Private Function Them(ByVal f As S06F_KBDinhLuong, ByVal MaNVL As String, ByVal SoLuong As String) As String
-        f.cboMaNVL.ChonMa(MaNVL)
+        f.cboMaNVL.aaValueCode = MaNVL
         f.txtDinhLuong.aaText = SoLuong
         Return TraLoi(Sub() f.btnThemNVL.PerformClick())
     End Function
@@ -62,9 +78,9 @@ Public Class S06F_KBDinhLuongTest
         DuLieuMau()
         Sql("insert into S06T_DinhLuong values ('MON2','NVL1','KDL','2026-01-01',null,1)")
         Dim f = Mo()
-        Assert.Equal("", TraLoi(Sub() f.cboMaMon.ChonMa("MON1")))
+        Assert.Equal("", Go(f.cboMaMon, "MON1" & vbCr))
         Assert.Equal("Tô", f.txtDVTMon.aaText)
-        Assert.Equal("Mã món này đã được tạo định lượng.", TraLoi(Sub() f.cboMaMon.ChonMa("MON2")))
+        Assert.Equal("Mã món này đã được tạo định lượng.", Go(f.cboMaMon, "MON2" & vbCr))
         Assert.Equal("Tô", f.txtDVTMon.aaText)
         Assert.False(f.cboMaMon.aaAcceptNextControl)
     End Sub
@@ -73,10 +89,10 @@ Public Class S06F_KBDinhLuongTest
     Public Sub ThemNVLBangEnterVaTuChoiKhiThieu()
         DuLieuMau()
         Dim f = Mo()
-        f.cboMaNVL.ChonMa("NVL1")
+        Assert.Equal("", Go(f.cboMaNVL, "NVL1" & vbCr))
         Assert.Equal("kg", f.txtDVTNVL.aaText)
         f.txtDinhLuong.aaText = "0.25"
-        Assert.Equal("", Phim(f.txtDinhLuong.Controls(0), Keys.Enter))
+        Assert.Equal("", Go(f.txtDinhLuong, vbCr))
         Dim r As DataRow = Dl(f).Rows(0)
         Assert.Equal({"0", "NVL1", "Thịt bò", "kg", "KDL", "Kho đồ lạnh", "0.25"},
                      {"ID", "MaNVL", "TenNVL", "DVTNVL", "MaKho", "TenKho", "DinhLuong"}.Select(Function(c) r(c).ToString()))
@@ -95,9 +111,15 @@ Public Class S06F_KBDinhLuongTest
         Sql("insert into S06T_DinhLuong values ('MON1','NVL1','KDL','2026-01-01',null,2),('MON1','NVL2','KDL','2026-01-01',null,3)")
         Dim f = Mo("MON1")
         Phim(f, Keys.F2)
-        f.g.Row = 1
-        Goi(f.g, "OnDoubleClick", EventArgs.Empty)
-        Assert.Equal({"NVL1", "2", "0"}, {f.cboMaNVL.aaValueCode, f.txtDinhLuong.aaText, f.txtID.aaText})
+        Dim nap = Function() String.Join(" ", f.cboMaNVL.aaValueCode, f.txtDinhLuong.aaText, f.txtID.aaText)
+        ' Nhấp đúp vào ô của một dòng chưa chọn, vào đầu một dòng khác, rồi vào ô của dòng đang chọn: dòng đó lên các ô nhập.
+        NhapDup(f.g, f.g.Columns("TenNVL").Index, 1)
+        Assert.Equal("NVL2 3 1", nap())
+        NhapDup(f.g, -1, 0)
+        Assert.Equal("NVL1 2 0", nap())
+        f.cboMaNVL.aaValueCode = "NVL2"
+        NhapDup(f.g, f.g.Columns("TenNVL").Index, 0)
+        Assert.Equal("NVL1 2 0", nap())
         f.txtDinhLuong.aaText = "5"
         Assert.Equal("", TraLoi(Sub() f.btnThemNVL.PerformClick()))
         Assert.Equal("Lưu thành công!", Phim(f, Keys.F4))
@@ -109,11 +131,10 @@ Public Class S06F_KBDinhLuongTest
         DuLieuMau()
         Dim f = Mo()
         Them(f, "NVL1", "2")
-        f.g.CurrentCell = f.g.Rows(0).Cells("TenKho")
-        f.g.BeginEdit(False)
+        NhapDup(f.g, f.g.Columns("TenKho").Index, 0)
         Assert.Same(f.cboKhoHang, f.g.Editor)
         f.cboKhoHang.SelectedValue = "KHAC"
-        f.g.EndEdit()
+        Gui(f.cboKhoHang, &H100, Keys.Enter)
         Assert.Equal({"Kho khác", "KHAC"}, {CStr(f.g(1, "TenKho")), CStr(f.g(1, "MaKho"))})
     End Sub
 
@@ -121,12 +142,17 @@ Public Class S06F_KBDinhLuongTest
     Public Sub LuuBangF4()
         DuLieuMau()
         Dim f = Mo()
-        f.cboMaMon.ChonMa("MON1")
+        f.cboMaMon.aaValueCode = "MON1"
         Them(f, "NVL1", "2")
         Them(f, "NVL2", "0.5")
-        Assert.Equal("Lưu thành công!", Phim(f, Keys.F4))
+        ' Phím tới ô đang giữ focus, như khi người dùng gõ.
+        Assert.Equal("Lưu thành công!", Phim(OFocus(), Keys.F4))
         Assert.Equal({"MON1 NVL1 KDL 1 1900-01-01 2.00", "MON1 NVL2 KDL 1 1900-01-01 0.50"}, DongDB())
         Assert.Equal({True, False, False}, {f.btnF2.Enabled, f.btnF4.Enabled, f.cboMaNVL.Enabled})
+        ' Hộp thông báo đã đóng, form được kích hoạt lại (WM_ACTIVATE): F2 vẫn tới form.
+        Gui(f, &H6, 1)
+        Assert.Equal("", Phim(OFocus(), Keys.F2))
+        Assert.True(f.btnF4.Enabled)
     End Sub
 
     <Fact>
@@ -136,7 +162,7 @@ Public Class S06F_KBDinhLuongTest
         Assert.Equal("Bạn chưa chọn món." & vbCrLf & "Bạn chưa nhập nguyên vật liệu.", Phim(f, Keys.F4))
         Them(f, "NVL1", "2")
         Assert.Equal("Bạn chưa chọn món." & vbCrLf, Phim(f, Keys.F4))
-        f.cboMaMon.ChonMa("MON1")
+        f.cboMaMon.aaValueCode = "MON1"
         Them(f, "NVL1", "3")
         Assert.Equal("Mã NVL NVL1 trùng nhau, đề nghị kiểm tra lại!", Phim(f, Keys.F4))
         Assert.Empty(DongDB())
@@ -181,7 +207,7 @@ Public Class S06F_KBDinhLuongTest
         DuLieuMau()
         Dim f = Mo()
         Sql("insert into S00T_HangHoa values ('MON3','Bún chả','Suất','MON'),('NVL3','Hành','kg','NVL')")
-        Assert.Equal("", Goi(f.lnkRefesh, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.lnkRefesh.Links(0))))
+        Assert.Equal("", TraLoi(Sub() Array.ForEach({&H201, &H202}, Sub(m) Gui(f.lnkRefesh, m, 1, &H50005))))
         f.cboMaMon.aaValueCode = "MON3"
         f.cboMaNVL.aaValueCode = "NVL3"
         Assert.Equal({"Bún chả", "Hành"}, {f.cboMaMon.aaValueName, f.cboMaNVL.aaValueName})

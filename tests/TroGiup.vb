@@ -28,6 +28,18 @@ Public Module TroGiup
         Return Bang(lenh).AsEnumerable().Select(Function(r) r(0).ToString()).ToArray()
     End Function
 
+    ''' <summary>Gửi thông điệp msg (phím, chuột, kích hoạt) tới c như hệ thống gửi: qua WndProc của c.</summary>
+    Public Sub Gui(ByVal c As Control, ByVal msg As Integer, ByVal wParam As Integer, Optional ByVal lParam As Integer = 0)
+        Dim m As Message = Message.Create(c.Handle, msg, New IntPtr(wParam), New IntPtr(lParam))
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {m})
+    End Sub
+
+    ''' <summary>Ô đang giữ focus, nơi Mono gửi phím người dùng gõ; Nothing khi không ô nào giữ.</summary>
+    Public Function OFocus() As Control
+        Dim x As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Return Control.FromHandle(x.GetMethod("GetFocus", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing))
+    End Function
+
     ''' <summary>Chạy hanhDong; mỗi lần một form loại tenLoai (hộp thông báo, hộp chọn file) mở ra thì xuLy làm với nó.</summary>
     Public Sub KhiMoForm(ByVal tenLoai As String, ByVal xuLy As Action(Of Form), ByVal hanhDong As Action)
         Dim t As New Timer With {.Interval = 100}

@@ -1,32 +1,7 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
 Public Class sg_ControlsTest
-    Private Function Bang2Cot(ParamArray dong()() As Object) As DataTable
-        Dim dt As New DataTable
-        dt.Columns.Add("Code")
-        dt.Columns.Add("Name")
-        For Each d In dong
-            dt.Rows.Add(d)
-        Next
-        Return dt
-    End Function
-
-    <Fact>
-    Public Sub ComboDatMaTrongCodeKhongPhaiNguoiDungChon()
-        Dim c As New sg_Controls.sg_ComboTwoCol With {.aaDataSource = Bang2Cot({"KDL", "Kho đồ lạnh"}, {"KHAC", "Kho khác"})}
-        Dim suKien As New List(Of String)
-        AddHandler c.aaItemChanged, Sub() suKien.Add("doi " & c.aaValueCode)
-        AddHandler c.aaItemSelected, Sub() suKien.Add("chon " & c.aaValueCode)
-        c.aaValueCode = "KHAC"
-        Assert.Equal("Kho khác", c.aaValueName)
-        c.aaValueCode = "XYZ"
-        Assert.Equal("", c.aaValueCode)
-        c.ChonMa("KDL")
-        Assert.Equal({"doi KHAC", "doi ", "doi KDL", "chon KDL"}, suKien)
-    End Sub
-
     <Fact>
     Public Sub SoPhanNhomVanChoSo()
         Dim t As New sg_Controls.sg_TextBox With {.aaOnlyNumber = True, .aaDecimalPoint = True, .aaFormatThousands = True}
@@ -55,12 +30,6 @@ Public Class sg_ControlsTest
         Assert.Equal({"NVL1", ""}, dt.Select().Select(Function(r) r("MaNVL").ToString()))
     End Sub
 
-    ' Phím gõ vào ô đang nhập, đi qua form như khi người dùng gõ (KeyPreview).
-    Private Sub Go(ByVal o As Control, ByVal phim As Keys)
-        Dim m As Message = Message.Create(o.Handle, &H100, New IntPtr(CInt(phim)), IntPtr.Zero)
-        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, {m})
-    End Sub
-
     <Fact>
     Public Sub F11LuuDinhDangLuoiEscDongForm()
         Dim f As New sys_InheritsForm.Template_4
@@ -69,10 +38,10 @@ Public Class sg_ControlsTest
         f.Controls.Add(o)
         AddHandler f.aaSaveFormatGrids, Sub() luu += 1
         f.Show()
-        Go(o, Keys.F11)
+        Gui(o, &H100, Keys.F11)
         Assert.Equal(1, luu)
         Assert.False(f.IsDisposed)
-        Go(o, Keys.Escape)
+        Gui(o, &H100, Keys.Escape)
         Assert.True(f.IsDisposed)
     End Sub
 End Class

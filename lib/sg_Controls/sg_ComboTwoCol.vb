@@ -124,7 +124,7 @@ Public Class sg_ComboTwoCol
     End Sub
 
     ''' <summary>Người dùng chọn mã Ma (từ danh sách, hoặc gõ rồi Enter hay rời ô): aaItemSelected khi danh sách có mã.</summary>
-    Friend Sub ChonMa(ByVal Ma As String)
+    Private Sub ChonMa(ByVal Ma As String)
         DatMa(Ma)
         If aaValueCode <> "" Then RaiseEvent aaItemSelected(Me, EventArgs.Empty)
     End Sub
@@ -136,6 +136,8 @@ Public Class sg_ComboTwoCol
 
     Private Sub cbo_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles cbo.KeyDown
         If e.KeyCode <> Keys.Enter Then Exit Sub
+        ' Ký tự Enter theo sau tới ô chữ của ComboBox thì Mono bỏ chọn (không báo): không cho nó tới.
+        e.SuppressKeyPress = True
         ChonMa(cbo.Text)
         ChuyenTiep(txtTen)
     End Sub
