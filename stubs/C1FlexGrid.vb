@@ -141,7 +141,6 @@ Namespace C1.Win.C1FlexGrid
             Editor.BringToFront()
             Editor.Focus()
             AddHandler Editor.LostFocus, AddressOf KetThucSua
-            AddHandler Editor.KeyDown, AddressOf Editor_KeyDown
         End Sub
 
         ''' <summary>Xong việc sửa bằng Editor (Enter, Editor mất focus): chữ của Editor vào ô, ẩn Editor, rồi AfterEdit.</summary>
@@ -150,15 +149,19 @@ Namespace C1.Win.C1FlexGrid
             Dim o As DataGridViewCell = oSua
             oSua = Nothing
             RemoveHandler Editor.LostFocus, AddressOf KetThucSua
-            RemoveHandler Editor.KeyDown, AddressOf Editor_KeyDown
             o.Value = Editor.Text
             Editor.Visible = False
             RaiseEvent AfterEdit(Me, New RowColEventArgs(o.RowIndex + 1, o.ColumnIndex + 1))
+            CType(o.OwningRow.DataBoundItem, DataRowView).EndEdit() ' thay đổi của dòng vào bảng ngay, để Lưu ghi nó
         End Sub
 
-        Private Sub Editor_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
-            If e.KeyCode = Keys.Enter Then KetThucSua(sender, e) : Focus()
-        End Sub
+        ''' <summary>Enter trong Editor xong việc sửa trên chính dòng của ô, trước khi DataGridView nhận Enter để xuống dòng.</summary>
+        Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+            If oSua Is Nothing OrElse keyData <> Keys.Enter Then Return MyBase.ProcessDialogKey(keyData)
+            KetThucSua(Editor, EventArgs.Empty)
+            Focus()
+            Return True
+        End Function
 
         ''' <summary>Độ rộng người dùng kéo được ghi lại như độ rộng đã đặt (Cols(i).Width).</summary>
         Protected Overrides Sub OnColumnWidthChanged(ByVal e As DataGridViewColumnEventArgs)

@@ -20,9 +20,13 @@ Public Class S06F_KBDinhLuongTest
         Return f
     End Function
 
-    ' Phím k tới c như bàn phím gửi (WM_KEYDOWN), qua KeyPreview của form.
+    ' Phím k tới c như vòng thông điệp gửi phím người dùng gõ (WM_KEYDOWN): trước hết bước tiền xử lý (ProcessCmdKey,
+    ' ProcessDialogKey của c và các ô chứa nó, nơi lưới nhận Enter), rồi, nếu chưa ai nhận, WndProc của c và KeyPreview của form.
     Private Function Phim(ByVal c As Control, ByVal k As Keys) As String
-        Return TraLoi(Sub() Gui(c, &H100, k))
+        Return TraLoi(Sub()
+                          Dim m As Message = Message.Create(c.Handle, &H100, New IntPtr(k), IntPtr.Zero)
+                          If c.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then Gui(c, &H100, k)
+                      End Sub)
     End Function
 
     ' Người dùng nhấp vào c rồi gõ chu (chữ, số; vbCr là Enter): mỗi phím (WM_KEYDOWN) tới ô đang giữ focus, ký tự của nó
@@ -129,13 +133,17 @@ Public Class S06F_KBDinhLuongTest
     <Fact>
     Public Sub SuaOTenKhoChonTuDanhSachKho()
         DuLieuMau()
-        Dim f = Mo()
-        Them(f, "NVL1", "2")
+        Sql("insert into S06T_DinhLuong values ('MON1','NVL1','KDL','2026-01-01',null,2),('MON1','NVL2','KDL','2026-01-01',null,3)")
+        Dim f = Mo("MON1")
+        Phim(f, Keys.F2)
         NhapDup(f.g, f.g.Columns("TenKho").Index, 0)
         Assert.Same(f.cboKhoHang, f.g.Editor)
-        f.cboKhoHang.SelectedValue = "KHAC"
-        Gui(f.cboKhoHang, &H100, Keys.Enter)
-        Assert.Equal({"Kho khác", "KHAC"}, {CStr(f.g(1, "TenKho")), CStr(f.g(1, "MaKho"))})
+        ' Xuống kho sau trong danh sách, Enter: ô của dòng đầu nhận kho đó, dòng đang chọn vẫn là dòng đầu.
+        Phim(f.cboKhoHang, Keys.Down)
+        Phim(f.cboKhoHang, Keys.Enter)
+        Assert.Equal({"Kho khác", "KHAC", "1"}, {CStr(f.g(1, "TenKho")), CStr(f.g(1, "MaKho")), f.g.Row.ToString()})
+        Assert.Equal("Lưu thành công!", Phim(OFocus(), Keys.F4))
+        Assert.Equal({"MON1 NVL1 KHAC 0 2.00", "MON1 NVL2 KDL 0 3.00"}, DongDB())
     End Sub
 
     <Fact>
