@@ -20,13 +20,9 @@ Public Class S06F_KBDinhLuongTest
         Return f
     End Function
 
-    ' Phím k tới c như vòng thông điệp gửi phím người dùng gõ (WM_KEYDOWN): trước hết bước tiền xử lý (ProcessCmdKey,
-    ' ProcessDialogKey của c và các ô chứa nó, nơi lưới nhận Enter), rồi, nếu chưa ai nhận, WndProc của c và KeyPreview của form.
+    ' Phím k tới c như người dùng gõ, qua KeyPreview của form.
     Private Function Phim(ByVal c As Control, ByVal k As Keys) As String
-        Return TraLoi(Sub()
-                          Dim m As Message = Message.Create(c.Handle, &H100, New IntPtr(k), IntPtr.Zero)
-                          If c.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then Gui(c, &H100, k)
-                      End Sub)
+        Return TraLoi(Sub() GuiPhim(c, k))
     End Function
 
     ' Người dùng nhấp vào c rồi gõ chu (chữ, số; vbCr là Enter): mỗi phím (WM_KEYDOWN) tới ô đang giữ focus, ký tự của nó
@@ -36,7 +32,7 @@ Public Class S06F_KBDinhLuongTest
         Return TraLoi(Sub()
                           For Each k As Char In chu
                               Dim o As Control = OFocus()
-                              Gui(o, &H100, AscW(Char.ToUpper(k)))
+                              GuiPhim(o, AscW(Char.ToUpper(k)))
                               Gui(o, &H102, AscW(k))
                           Next
                       End Sub)

@@ -34,6 +34,15 @@ Public Module TroGiup
         GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {m})
     End Sub
 
+    ''' <summary>
+    ''' Phím k tới c như vòng thông điệp gửi phím người dùng gõ (WM_KEYDOWN): trước hết bước tiền xử lý (ProcessCmdKey,
+    ''' ProcessDialogKey của c và các ô chứa nó, nơi lưới nhận Enter), rồi, nếu chưa ai nhận, WndProc của c.
+    ''' </summary>
+    Public Sub GuiPhim(ByVal c As Control, ByVal k As Keys)
+        Dim m As Message = Message.Create(c.Handle, &H100, New IntPtr(k), IntPtr.Zero)
+        If c.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then Gui(c, &H100, k)
+    End Sub
+
     ''' <summary>Ô đang giữ focus, nơi Mono gửi phím người dùng gõ; Nothing khi không ô nào giữ.</summary>
     Public Function OFocus() As Control
         Dim x As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")

@@ -38,10 +38,10 @@ Public Class sg_ControlsTest
         f.Controls.Add(o)
         AddHandler f.aaSaveFormatGrids, Sub() luu += 1
         f.Show()
-        Gui(o, &H100, Keys.F11)
+        GuiPhim(o, Keys.F11)
         Assert.Equal(1, luu)
         Assert.False(f.IsDisposed)
-        Gui(o, &H100, Keys.Escape)
+        GuiPhim(o, Keys.Escape)
         Assert.True(f.IsDisposed)
     End Sub
 End Class
