@@ -44,7 +44,6 @@ Public Class sys_ConData
 
     Public Function ExecCommand_ReturnTable(ByVal c As MySqlCommand) As DataTable
         Dim dt As New DataTable
-        c.Transaction = tr
         Using da As New MySqlDataAdapter(c)
             da.Fill(dt)
         End Using
@@ -52,7 +51,6 @@ Public Class sys_ConData
     End Function
 
     Public Sub ExecCommand_NoReturn(ByVal c As MySqlCommand)
-        c.Transaction = tr
         c.ExecuteNonQuery()
     End Sub
 
@@ -81,7 +79,6 @@ Public Class sys_ConData
     ''' thì bỏ qua.
     ''' </summary>
     Public Sub UpdateTable(ByVal c As MySqlCommand, ByVal dt As DataTable)
-        c.Transaction = tr
         Using da As New MySqlDataAdapter(c), cb As New MySqlCommandBuilder(da)
             cb.ConflictOption = ConflictOption.OverwriteChanges
             da.InsertCommand = cb.GetInsertCommand()

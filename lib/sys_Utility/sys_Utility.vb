@@ -10,7 +10,7 @@ Public Class sys_Utility
     ''' <summary>Bật hoặc tắt các ô sg_ và các khung chứa chúng; không đụng tới các nút F (EnableButton đặt).</summary>
     Public Shared Sub Enable_Control(ByVal IsEnable As Boolean, ByVal frm As Control)
         For Each c As Control In frm.Controls
-            If TypeOf c Is sg_ComboTwoCol OrElse TypeOf c Is sg_TextBox OrElse TypeOf c Is sg_DateTimePicker Then
+            If TypeOf c Is sg_CoNhan Then
                 c.Enabled = IsEnable
             ElseIf TypeOf c Is GroupBox OrElse TypeOf c Is Panel Then
                 c.Enabled = IsEnable
@@ -23,7 +23,7 @@ Public Class sys_Utility
     Private Shared Function OTheoCot(ByVal dr As DataRow, ByVal cha As Control) As List(Of Control)
         Dim ds As New List(Of Control)
         For Each c As Control In cha.Controls
-            If TypeOf c Is sg_ComboTwoCol OrElse TypeOf c Is sg_TextBox OrElse TypeOf c Is sg_DateTimePicker Then
+            If TypeOf c Is sg_CoNhan Then
                 If c.Name.Length > 3 AndAlso dr.Table.Columns.Contains(c.Name.Substring(3)) Then ds.Add(c)
             Else
                 ds.AddRange(OTheoCot(dr, c))
