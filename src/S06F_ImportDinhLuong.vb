@@ -130,8 +130,8 @@ Public Class S06F_ImportDinhLuong
             ' instead of adding to them.
             dtItem2 = S06M_DinhLuong.o.ExecCommand_ReturnTable(S06M_DinhLuong.o.Get_NewCommand)
             ' The sheet must have the columns MaHang, MaNVL, NgayBatDau, NgayKetThuc, MaKho and
-            ' DinhLuong. If one is missing, the loop stops and dtItem2 keeps only the rows added
-            ' so far.
+            ' DinhLuong. If one is missing or a value is bad, the loop stops and the pending rows
+            ' are dropped, so no incomplete set is saved.
             For Each dr In dt.Rows
                 Dim drItem As DataRow = dtItem2.NewRow
 
@@ -145,6 +145,7 @@ Public Class S06F_ImportDinhLuong
             Next
 
         Catch ex As Exception
+            dtItem2 = Nothing
             MessageBox.Show("Lỗi :" & ex.Message)
         End Try
     End Sub

@@ -203,8 +203,8 @@ Public Class S06F_KBDinhLuong
             s = s + "Bạn chưa chọn món." & vbCrLf
             cboMaMon.Focus()
         End If
-        ' Rows.Count includes rows marked Deleted but not yet saved.
-        If dtItem.Rows.Count = 0 Then
+        ' Select() counts only current rows, not rows marked Deleted but not yet saved.
+        If dtItem.Select().Length = 0 Then
             s = s + "Bạn chưa nhập nguyên vật liệu."
 
         End If
@@ -422,9 +422,10 @@ Public Class S06F_KBDinhLuong
                                                   "MaNVL='" & cboMaNVL.aaValueCode & "'")
             Dim dr As DataRow
             If drs.Length >= 1 Then
-                ' If several rows match, the last one is the one edited.
+                ' If several rows match, the last one is the one edited. Rows marked Deleted are
+                ' skipped, as reading their items throws.
                 For j As Integer = 0 To dtItem.Rows.Count - 1
-                    If dtItem.Rows(j).Item("ID") = txtID.aaText And _
+                    If dtItem.Rows(j).RowState <> DataRowState.Deleted AndAlso dtItem.Rows(j).Item("ID") = txtID.aaText AndAlso _
                         dtItem.Rows(j).Item("MaNVL") = cboMaNVL.aaValueCode Then dr = dtItem.Rows(j)
                 Next
             Else
@@ -464,14 +465,15 @@ Public Class S06F_KBDinhLuong
             If g.Item(g.Row, "MaNVL") = "" Then Exit Sub
             For Each r As DataRow In dtItem.Rows
                 ' Rows are matched on both MaNVL and ID. Loading ID into the hidden txtID is what
-                ' makes the next Thêm NVL overwrite this row instead of adding one.
-                If r.Item("MaNVL") = g.Item(g.Row, "MaNVL") And r.Item("ID") = g.Item(g.Row, "ID") Then
+                ' makes the next Thêm NVL overwrite this row instead of adding one. Rows marked
+                ' Deleted are skipped.
+                If r.RowState <> DataRowState.Deleted AndAlso r.Item("MaNVL") = g.Item(g.Row, "MaNVL") AndAlso r.Item("ID") = g.Item(g.Row, "ID") Then
                     sys_Utility.sys_Utility.SetDataToControl(r, Me)
                     Exit Sub
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox("Lỗi: " & ex.Message, MsgBoxStyle.OkOnly, "Thong bao")
         End Try
     End Sub
 
@@ -489,9 +491,8 @@ Public Class S06F_KBDinhLuong
     End Sub
 
     Private Sub g_AfterEdit(sender As System.Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles g.AfterEdit
-        ' This runs after any cell edit, not only TenKho, and copies the hidden combo's current
-        ' value into MaKho.
-        g.Item(g.Row, "MaKho") = cboKhoHang.SelectedValue
+        ' After a TenKho edit, the hidden combo's current value goes into MaKho.
+        If g.Cols(e.Col).Name = "TenKho" Then g.Item(g.Row, "MaKho") = cboKhoHang.SelectedValue
     End Sub
 
     Private Sub g_StartEdit(sender As System.Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles g.StartEdit

@@ -46,14 +46,19 @@ Public Class S06F_TinhDinhLuong
 
     Private Sub btnTinh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTinh.Click
         Try
+            ' The button is off while the days run, so a click during the loop's DoEvents starts no
+            ' second run on the same connection.
+            btnTinh.Enabled = False
             Cursor = Cursors.WaitCursor
             TinhDinhLuong()
 
             Cursor = Cursors.Default
+            btnTinh.Enabled = True
             MsgBox("Tính thành công.", , "Thong Bao")
 
         Catch ex As Exception
             Cursor = Cursors.Default
+            btnTinh.Enabled = True
             MsgBox("Lỗi:" & ex.Message, , "Thong Bao")
         End Try
 

@@ -9,7 +9,8 @@ Module S06M_DinhLuong
     Public lg As String = "v"
     Public strUser As String = ""
     ''' <summary>
-    ''' Forms match by Name only; if one with that name is open, frm is not shown.
+    ''' Forms match by Name only; if one with that name is open, frm is not shown, the open one is
+    ''' activated and True is returned.
     ''' </summary>
     Public Function CheckFormIsLoad(ByVal frm As Form) As Boolean
         CheckFormIsLoad = False
@@ -20,12 +21,12 @@ Module S06M_DinhLuong
             If frm.Name = arr_f(i).Name Then
                 TempForm = True
                 For j = 1 To TotalForm
-                    If frm.Name = myForm(i).Name Then
-                        myForm(i).Activate()
-                        Exit Function
+                    If frm.Name = arr_f(i).Name Then
+                        arr_f(i).Activate()
+                        Return TempForm
                     End If
                 Next
-                Exit Function
+                Return TempForm
             End If
         Next
 

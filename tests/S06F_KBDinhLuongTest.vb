@@ -124,6 +124,16 @@ Public Class S06F_KBDinhLuongTest
         Assert.Equal("", TraLoi(Sub() f.btnThemNVL.PerformClick()))
         Assert.Equal("Lưu thành công!", Phim(f, Keys.F4))
         Assert.Equal({"MON1 NVL1 KDL 0 1900-01-01 5.00", "MON1 NVL2 KDL 0 3.00"}, DongDB())
+        ' Dòng đầu bị xoá trên lưới (đầu dòng, Delete): nhấp đúp dòng còn lại vẫn nạp nó, Thêm NVL ghi đè nó.
+        Phim(f, Keys.F2)
+        NhapDup(f.g, -1, 0)
+        Phim(f.g, Keys.Delete)
+        NhapDup(f.g, f.g.Columns("TenNVL").Index, 0)
+        Assert.Equal("NVL2 3 1", nap())
+        f.txtDinhLuong.aaText = "4"
+        Assert.Equal("", TraLoi(Sub() f.btnThemNVL.PerformClick()))
+        Assert.Equal("Lưu thành công!", Phim(f, Keys.F4))
+        Assert.Equal({"MON1 NVL2 KDL 0 1900-01-01 4.00"}, DongDB())
     End Sub
 
     <Fact>
@@ -138,8 +148,12 @@ Public Class S06F_KBDinhLuongTest
         Phim(f.cboKhoHang, Keys.Down)
         Phim(f.cboKhoHang, Keys.Enter)
         Assert.Equal({"Kho khác", "KHAC", "1"}, {CStr(f.g(1, "TenKho")), CStr(f.g(1, "MaKho")), f.g.Row.ToString()})
+        ' Sửa ô Định lượng của dòng sau: kho của dòng đó giữ nguyên.
+        NhapDup(f.g, f.g.Columns("DinhLuong").Index, 1)
+        Go(OFocus(), "4")
+        Phim(OFocus(), Keys.Enter)
         Assert.Equal("Lưu thành công!", Phim(OFocus(), Keys.F4))
-        Assert.Equal({"MON1 NVL1 KHAC 0 2.00", "MON1 NVL2 KDL 0 3.00"}, DongDB())
+        Assert.Equal({"MON1 NVL1 KHAC 0 2.00", "MON1 NVL2 KDL 0 4.00"}, DongDB())
     End Sub
 
     <Fact>

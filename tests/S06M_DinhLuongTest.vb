@@ -31,6 +31,9 @@ Public Class S06M_DinhLuongTest
         Assert.Equal(New Date(Now.Year, Now.Month, 1), f.dtpTuNgay.aaValue.Date)
         f.dtpTuNgay.aaValue = tuNgay
         f.dtpDenNgay.aaValue = denNgay
+        ' Người dùng bấm Tính lần nữa khi ngày đầu vừa tính xong: không có lần tính thứ hai.
+        Dim bamLai As Boolean
+        AddHandler f.Label1.TextChanged, Sub() If Not bamLai Then bamLai = True : f.btnTinh.PerformClick()
         Dim chu As String = TraLoi(Sub() f.btnTinh.PerformClick()) & "|" & f.Label1.Text
         f.Close()
         Return chu
