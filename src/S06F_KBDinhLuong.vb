@@ -62,7 +62,7 @@ Public Class S06F_KBDinhLuong
             Me.Close()
         End Try
     End Sub
-    Private Sub MyFrom_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub S06F_KBDinhLuong_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F2 Then
             ' Nothing is passed for sender and e because the click handlers do not use them.
             If btnF2.Enabled And btnF2.Visible Then btnF2_Click(Nothing, Nothing)
@@ -349,7 +349,7 @@ Public Class S06F_KBDinhLuong
         End Try
     End Sub
 
-    Private Sub cboMaMon_aaItemChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMaMon.aaItemSelected
+    Private Sub cboMaMon_aaItemSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMaMon.aaItemSelected
         Try
             If cboMaMon.aaValueCode = "" Then Exit Sub
             Dim dt As DataTable = LayThongTinMon(cboMaMon.aaValueCode)

@@ -7,7 +7,7 @@ Public Class S06F_TinhDinhLuong
     Dim o As sys_ConData.sys_ConData
     Public lg As String = "v"
     Dim strUser As String = ""
-    Private Sub TinhGiaVon_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub S06F_TinhDinhLuong_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             dtpTuNgay.aaValue = New Date(Date.Now.Year, Date.Now.Month, 1)
