@@ -46,7 +46,7 @@ Public Class S06F_ImportDinhLuong
                 .Redraw = True
             End With
         Catch ex As Exception
-            Throw (ex)
+            Throw ex
         End Try
     End Sub
 #End Region
@@ -73,18 +73,16 @@ Public Class S06F_ImportDinhLuong
         Try
             Dim dtSheet As DataTable
             Dim FileExcel As New OpenFileDialog()
-            FileExcel.FilterIndex() = 1
+            FileExcel.FilterIndex = 1
             FileExcel.Filter = "File Excel Excel|*.xls"
             FileExcel.DefaultExt = "xls"
             FileExcel.RestoreDirectory = True
-            Dim Path As String = ""
             If FileExcel.ShowDialog() = DialogResult.OK Then
                 txtDuongDan.aaText = FileExcel.FileName
             End If
             ' If the dialog is cancelled, the previous path stays and its sheet list is read
             ' again.
             If txtDuongDan.aaText.Trim.Length = 0 Then Exit Sub
-            dtSheet = New DataTable
             Dim objExportExcel As New sys_ExportExcel.sys_ExportExcel()
             dtSheet = objExportExcel.GetDSSheetExcel(txtDuongDan.aaText).Tables(0)
             cboSheet.aaDataSource = dtSheet
@@ -97,12 +95,9 @@ Public Class S06F_ImportDinhLuong
     Private Sub btnImportDuLieu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportDuLieu.Click
         Try
             Dim dr As DataRow
-            Dim objExeciExcel As New sys_ExportExcel.sys_ExportExcel
+            Dim objExportExcel As New sys_ExportExcel.sys_ExportExcel
             Dim objExcel As New Excel.Application
-            Dim Table_In As String = ""
-            Dim Table_Out As String = ""
-            Dim dSheet As Integer = 0
-            If cboSheet.aaValueCode.ToString.Trim.Length = 0 Then
+            If cboSheet.aaValueCode.Trim.Length = 0 Then
                 MessageBox.Show("Bạn chưa chọn sheet Excel cần import.", "DemoSoft", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
@@ -110,13 +105,10 @@ Public Class S06F_ImportDinhLuong
                 MessageBox.Show("Bạn chưa chọn vùng excel cần import.", "DemoSoft", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
-            Table_In = txtDocTuViTri.aaText
-            Table_Out = txtDocDenViTri.aaText
             ' For example, "A2" and "F50" give "A2:F50". Neither cell reference is checked before
             ' the read.
-            Dim sRange As String = Table_In & ":" & Table_Out
-            Dim dt As New DataTable
-            dt = objExeciExcel.GetSheetData(txtDuongDan.aaText, cboSheet.aaValueCode, sRange).Tables(0)
+            Dim sRange As String = txtDocTuViTri.aaText & ":" & txtDocDenViTri.aaText
+            Dim dt As DataTable = objExportExcel.GetSheetData(txtDuongDan.aaText, cboSheet.aaValueCode, sRange).Tables(0)
             dt.TableName = "TableImport"
             With g
                 .Redraw = False
