@@ -176,8 +176,7 @@ Public Class S06F_KBDinhLuong
         Try
             S06M_DinhLuong.o.Add_NewCommand("S06S_LayThongTinHH", cmdType.emStore)
             S06M_DinhLuong.o.Add_MyParametersCommand("@MaHang", SqlDbType.NVarChar, MaMon)
-            Dim dt As DataTable = S06M_DinhLuong.o.ExecCommand_ReturnTable(S06M_DinhLuong.o.Get_NewCommand)
-            Return dt
+            Return S06M_DinhLuong.o.ExecCommand_ReturnTable(S06M_DinhLuong.o.Get_NewCommand)
         Catch ex As Exception
             Throw ex
         End Try
@@ -198,7 +197,7 @@ Public Class S06F_KBDinhLuong
         btnF5.Enabled = Xoa
     End Sub
     Private Function CheckDataBeforeSave() As String
-        Dim s As String = "", i As Integer = 0
+        Dim s As String = ""
         If cboMaMon.aaValueCode = "" Then
             s = s + "Bạn chưa chọn món." & vbCrLf
             cboMaMon.Focus()

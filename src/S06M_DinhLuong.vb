@@ -41,11 +41,10 @@ Module S06M_DinhLuong
     End Function
 
     Public Function GetEmpID_byUser(ByVal obj As sys_ConData.sys_ConData, ByVal strUser As String, ByVal lg As String) As String
-        Dim dtbTemp As New DataTable
         obj.Add_NewCommand("S00S_GetEmpID_ByUser", sys_ConData.sys_ConData.cmdType.StoredProcedure)
         obj.Add_MyParametersCommand("@UserID", SqlDbType.NVarChar, strUser)
         obj.Add_MyParametersCommand("@lang", SqlDbType.NVarChar, lg)
-        dtbTemp = obj.ExecCommand_ReturnTable(obj.Get_NewCommand)
+        Dim dtbTemp As DataTable = obj.ExecCommand_ReturnTable(obj.Get_NewCommand)
         ' Zero or several matching rows both give an empty string.
         If dtbTemp.Rows.Count = 1 Then
             Return dtbTemp.Rows(0).Item(0)
@@ -56,11 +55,9 @@ Module S06M_DinhLuong
 
 
     Public Function GetCompanyInfo() As DataTable
-        Dim dt As DataTable
         Try
             ' Uses the module's o, which must be assigned before this is called.
-            dt = o.ExecQuery_ReturnTable("exec dbo.Company_Info")
-            Return dt
+            Return o.ExecQuery_ReturnTable("exec dbo.Company_Info")
         Catch ex As Exception
             Throw ex
         End Try
